@@ -86,10 +86,10 @@ Public Class frmExample
 		Dim sDatabasePath As System.String
 		sDatabasePath = System.Windows.Forms.Application.StartupPath
 		' Drops the last two folders of the startup path, e.g. "C:\App\bin\Debug" becomes
-		' "C:\App", where Example.rd is expected. With fewer than two backslashes, LastIndexOf
-		' returns -1 and Substring throws.
-		sDatabasePath = sDatabasePath.Substring (0, sDatabasePath.LastIndexOf ("\"))
-		sDatabasePath = sDatabasePath.Substring (0, sDatabasePath.LastIndexOf ("\"))
+		' "C:\App", where Example.rd is expected. It cuts at the platform's separator; with fewer
+		' than two separators, LastIndexOf returns -1 and Substring throws.
+		sDatabasePath = sDatabasePath.Substring (0, sDatabasePath.LastIndexOf (System.IO.Path.DirectorySeparatorChar))
+		sDatabasePath = sDatabasePath.Substring (0, sDatabasePath.LastIndexOf (System.IO.Path.DirectorySeparatorChar))
 		getDatabasePath = sDatabasePath
 	End Function
 #End Region

@@ -112,10 +112,11 @@ Public Class frmExample
 
         ' Stripping down the right folders in order to get to the needed path to navigate 
         ' to the resource file.
-        path = path.Substring(0, path.LastIndexOf("\"))
-        ' The path is cut back by two folders, so "C:\Proj\bin\Debug" becomes "C:\Proj". With
-        ' fewer than two backslashes, LastIndexOf returns -1 and Substring throws.
-        path = path.Substring(0, path.LastIndexOf("\"))
+        path = path.Substring(0, path.LastIndexOf(System.IO.Path.DirectorySeparatorChar))
+        ' The path is cut back by two folders at the platform's separator, so "C:\Proj\bin\Debug"
+        ' becomes "C:\Proj". With fewer than two separators, LastIndexOf returns -1 and Substring
+        ' throws.
+        path = path.Substring(0, path.LastIndexOf(System.IO.Path.DirectorySeparatorChar))
 
         ' Returning the calculated path to the program
         getDatabasePath = path

@@ -240,7 +240,7 @@ Namespace LayerBR.Facade.Einstellung
             ' Resource and help files share the base name DATEINAME_RESOURCEDATEI_SPRACHE plus the
             ' language ID in the application folder and differ only in their extension.
             objCacheBDO.PfadRessourceDateiSprache = My.Application.Info.DirectoryPath & objCacheBDO.BACKSLASH & objCacheBDO.DATEINAME_RESOURCEDATEI_SPRACHE & strSpracheID & objCacheBDO.DATEIERWEITERUNG_RESOURCEDATEI
-            objCacheBDO.VellanexHilfe.init(My.Application.Info.DirectoryPath & objCacheBDO.BACKSLASH & objCacheBDO.DATEINAME_RESOURCEDATEI_SPRACHE & strSpracheID & objCacheBDO.DATEIERWEITERUNG_HILFEDATEI, strSpracheID)
+            objCacheBDO.HepHilfe.init(My.Application.Info.DirectoryPath & objCacheBDO.BACKSLASH & objCacheBDO.DATEINAME_RESOURCEDATEI_SPRACHE & strSpracheID & objCacheBDO.DATEIERWEITERUNG_HILFEDATEI, strSpracheID)
             ' The error report, license and update components all get the current key together
             ' with the new language.
             objCacheBDO.Fehlerbericht.changeData(strSpracheID, objEinstellungBDO.Lizenzschlüssel)
@@ -307,22 +307,22 @@ Namespace LayerBR.Facade.Einstellung
         'Block UpdateDLL END
 
 
-        'Block VellanexHelpDLL
+        'Block HepHelpDLL
         ''' <summary>
-        ''' initialisiert die VellanexHelpdll
+        ''' initialisiert die HepHelpdll
         ''' </summary>
-        Public Sub initialisiereVellanexHelpDLL()
-            objCacheBDO.VellanexHilfe.init(My.Application.Info.DirectoryPath & objCacheBDO.BACKSLASH & objCacheBDO.DATEINAME_RESOURCEDATEI_SPRACHE & objEinstellungBDO.StandardSprache & objCacheBDO.DATEIERWEITERUNG_HILFEDATEI, objEinstellungBDO.StandardSprache)
+        Public Sub initialisiereHepHelpDLL()
+            objCacheBDO.HepHilfe.init(My.Application.Info.DirectoryPath & objCacheBDO.BACKSLASH & objCacheBDO.DATEINAME_RESOURCEDATEI_SPRACHE & objEinstellungBDO.StandardSprache & objCacheBDO.DATEIERWEITERUNG_HILFEDATEI, objEinstellungBDO.StandardSprache)
         End Sub
 
         Public Sub öffneHilfe(ByVal strThema As String)
-            objCacheBDO.VellanexHilfe.showHelp(True, strThema)
+            objCacheBDO.HepHilfe.showHelp(True, strThema)
         End Sub
 
-        Public Sub schließeVellanexHelpDLL()
-            objCacheBDO.VellanexHilfe.release()
+        Public Sub schließeHepHelpDLL()
+            objCacheBDO.HepHilfe.release()
         End Sub
-        'Block VellanexHelpDLL ENDE
+        'Block HepHelpDLL ENDE
 
 
         'Block ErrorReportDLL
