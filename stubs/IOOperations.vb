@@ -36,11 +36,12 @@ Namespace LanreTec.IOOperations
         End Function
 
         ''' <summary>
-        ''' The path of strToPath relative to the folder of the file strFromFile.
+        ''' The path of strToPath relative to the folder of the file strFromFile. A backslash counts
+        ''' as a separator, as in the paths that RDEdit builds.
         ''' </summary>
         Public Function createRelativePath(ByVal strFromFile As String, ByVal strToPath As String) As String
-            Dim objFrom As New Uri(IO.Path.GetFullPath(strFromFile))
-            Dim objTo As New Uri(IO.Path.GetFullPath(strToPath))
+            Dim objFrom As New Uri(IO.Path.GetFullPath(strFromFile.Replace("\"c, IO.Path.DirectorySeparatorChar)))
+            Dim objTo As New Uri(IO.Path.GetFullPath(strToPath.Replace("\"c, IO.Path.DirectorySeparatorChar)))
             Return Uri.UnescapeDataString(objFrom.MakeRelativeUri(objTo).ToString()).Replace("/"c, IO.Path.DirectorySeparatorChar)
         End Function
 

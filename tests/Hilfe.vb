@@ -55,7 +55,7 @@ Friend Module Hilfe
     ''' Wartet auf das Fenster mit genau diesem Titel und liefert seine ID.
     ''' </summary>
     Friend Function warteAufFenster(ByVal strTitel As String) As String
-        Return xdotool("search --sync --name ""^" & strTitel & "$""").Split(CChar(vbLf))(0)
+        Return xdotool("search --sync --onlyvisible --name ""^" & strTitel & "$""").Split(CChar(vbLf))(0)
     End Function
 
 End Module

@@ -134,11 +134,11 @@ Public Class frmHaupt
                 Else
                     'Dateiressource
                     strDatei = Mid(VB6.GetItemString(lstRD, i), 12)
-                    ' A path without DOPPELPUNKT is taken as relative and prefixed with the list
-                    ' file's directory, including its trailing BACKSLASH.
-                    If Mid(VB6.GetItemString(lstRD, i), 12).IndexOf(objCacheBDO.DOPPELPUNKT) = -1 Then
+                    ' A path without DOPPELPUNKT that is not rooted either is taken as relative and
+                    ' prefixed with the list file's directory, up to its last BACKSLASH or separator.
+                    If Mid(VB6.GetItemString(lstRD, i), 12).IndexOf(objCacheBDO.DOPPELPUNKT) = -1 And Not IO.Path.IsPathRooted(strDatei) Then
                         'Relativer Pfad: die Datei liegt im Verzeichnis der Ressourcenliste.
-                        strDatei = objCacheBDO.Dateiname.Substring(0, objCacheBDO.Dateiname.LastIndexOf(objCacheBDO.BACKSLASH) + 1) & strDatei
+                        strDatei = objCacheBDO.Dateiname.Substring(0, objCacheBDO.Dateiname.LastIndexOfAny((objCacheBDO.BACKSLASH & IO.Path.DirectorySeparatorChar).ToCharArray()) + 1) & strDatei
                     End If
 
 

@@ -109,9 +109,10 @@ Namespace LayerUI.Forms
                     End If
                     ' On No, a free ID is taken from the first gap at or after the collision,
                     ' which assumes the list is sorted ascending. Example: entering 2 into 1,2,3,7
-                    ' gives 4.
+                    ' gives 4. Past the last entry the text is empty and Val gives 0, so the end of
+                    ' the list counts as a gap: entering 2 into 1,2,3 gives 4 too.
                     If antwort = DialogResult.No And i > 0 Then
-                        If CLng(Mid(VB6.GetItemString(frmHaupt.lstRD, i - 1), 1, 9)) <> CLng(Mid(VB6.GetItemString(frmHaupt.lstRD, i), 1, 9)) - 1 Then
+                        If CLng(Mid(VB6.GetItemString(frmHaupt.lstRD, i - 1), 1, 9)) <> Val(Mid(VB6.GetItemString(frmHaupt.lstRD, i), 1, 9)) - 1 Then
                             TempID = CLng(Mid(VB6.GetItemString(frmHaupt.lstRD, i - 1), 1, 9)) + 1
                             Me.txtRessourceID.Text = New String(CChar(objCacheBDO.NULL), 9 - Len(CStr(TempID))) & TempID
                             Exit For
