@@ -56,17 +56,17 @@ Friend Module RDEditHilfe
     End Function
 
     ''' <summary>
-    ''' Ruft die Aktion mit dem nächsten modalen Dialog dieses Typs auf, sobald er offen ist. Der
-    ''' Zeitgeber kommt zurück, damit ein Test ihn anhalten kann, wenn kein Dialog kommen darf.
+    ''' Ruft die Aktion mit dem nächsten modalen Dialog auf, für den die Prüfung gilt, sobald er offen
+    ''' ist. Der Zeitgeber kommt zurück, damit ein Test ihn anhalten kann, wenn kein Dialog kommt.
     ''' </summary>
-    Friend Function beimDialog(Of T As Form)(ByVal objAktion As Action(Of T)) As Timer
+    Friend Function beimDialog(ByVal objPrüfung As Func(Of Form, Boolean), ByVal objAktion As Action(Of Form)) As Timer
         Dim objTimer As New Timer
         objTimer.Interval = 100
         AddHandler objTimer.Tick, Sub()
                                       For Each objForm As Form In Application.OpenForms
-                                          If objForm.Modal And TypeOf objForm Is T Then
+                                          If objForm.Modal AndAlso objPrüfung(objForm) Then
                                               objTimer.Stop()
-                                              objAktion(DirectCast(objForm, T))
+                                              objAktion(objForm)
                                               Exit For
                                           End If
                                       Next
@@ -79,30 +79,36 @@ Friend Module RDEditHilfe
     ''' Beantwortet die nächste Meldung; ihre Überschrift kommt in objÜberschrift.
     ''' </summary>
     Friend Function beantworteMeldung(ByVal objAntwort As DialogResult, Optional ByVal objÜberschrift As Text.StringBuilder = Nothing) As Timer
-        Return beimDialog(Of Form)(Sub(objForm)
-                                       If objÜberschrift IsNot Nothing Then objÜberschrift.Append(objForm.Text)
-                                       objForm.DialogResult = objAntwort
-                                   End Sub)
+        Return beimDialog(Function(objForm) objForm.GetType().Name = "MessageBoxForm",
+                          Sub(objForm)
+                              If objÜberschrift IsNot Nothing Then objÜberschrift.Append(objForm.Text)
+                              objForm.DialogResult = objAntwort
+                          End Sub)
     End Function
 
     ''' <summary>
     ''' Wählt im nächsten Dateidialog die Datei, wie ein Anwender sie eintippt.
     ''' </summary>
     Friend Sub wähleDatei(ByVal strDatei As String)
-        beimDialog(Of Form)(Sub(objForm)
-                                objForm.Controls.OfType(Of ComboBox)().First(Function(objFeld) objFeld.Text = String.Empty).Text = strDatei
-                                objForm.Controls.OfType(Of Button)().First(Function(objKnopf) objKnopf.Text = "Open" Or objKnopf.Text = "Save").PerformClick()
-                            End Sub)
+        beimDialog(Function(objForm) objForm.GetType().Name = "DialogForm",
+                   Sub(objForm)
+                       objForm.Controls.OfType(Of ComboBox)().First(Function(objFeld) objFeld.Text = String.Empty).Text = strDatei
+                       objForm.Controls.OfType(Of Button)().First(Function(objKnopf) objKnopf.Text = "Open" Or objKnopf.Text = "Save").PerformClick()
+                   End Sub)
     End Sub
 
     ''' <summary>
-    ''' Füllt den nächsten Ressourcendialog mit der Aktion und bestätigt ihn mit OK.
+    ''' Füllt den nächsten Ressourcendialog mit der Aktion und bestätigt ihn mit OK; bleibt er offen,
+    ''' wird er abgebrochen.
     ''' </summary>
     Friend Sub imRessourcendialog(ByVal objAktion As Action(Of frmRessourceBearbeiten))
-        beimDialog(Of frmRessourceBearbeiten)(Sub(objDialog)
-                                                  objAktion(objDialog)
-                                                  objDialog.cmdOK.PerformClick()
-                                              End Sub)
+        beimDialog(Function(objForm) TypeOf objForm Is frmRessourceBearbeiten,
+                   Sub(objForm)
+                       Dim objDialog As frmRessourceBearbeiten = DirectCast(objForm, frmRessourceBearbeiten)
+                       objAktion(objDialog)
+                       objDialog.cmdOK.PerformClick()
+                       If objDialog.Visible Then objDialog.cmdAbbrechen.PerformClick()
+                   End Sub)
     End Sub
 
     ''' <summary>

@@ -66,9 +66,9 @@ Public Class RDEditStartTests
                                            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objDialog, {New KeyEventArgs(Keys.F1)})
                                            objDialog.Close()
                                        End Sub
-        beimDialog(Of RDEdit.LayerUI.Forms.frmStatistik)(objF1)
+        beimDialog(Function(objForm) TypeOf objForm Is RDEdit.LayerUI.Forms.frmStatistik, objF1)
         Assert.Contains(": " & holeText(201), ausgabe(Sub() frmHaupt().mnuStatistik.PerformClick()))
-        beimDialog(Of RDEdit.LayerUI.Forms.frmRessourceBearbeiten)(objF1)
+        beimDialog(Function(objForm) TypeOf objForm Is RDEdit.LayerUI.Forms.frmRessourceBearbeiten, objF1)
         Assert.Contains(": " & holeText(68), ausgabe(Sub() frmHaupt().mnuRessourceHinzufügen.PerformClick()))
     End Sub
 

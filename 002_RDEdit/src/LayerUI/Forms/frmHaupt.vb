@@ -236,8 +236,9 @@ Public Class frmHaupt
             Application.UseWaitCursor = False
 
             ' Only a build that reaches this point ends a run started with -e2. Every early Exit
-            ' Sub leaves the window open.
-            If blnNachOperationSchließen = True Then Application.Exit()
+            ' Sub leaves the window open. Closing the main form ends the program; under Mono,
+            ' Application.Exit hangs when FormClosing ends with End.
+            If blnNachOperationSchließen = True Then Me.Close()
 
         End If
     End Sub
