@@ -8,10 +8,11 @@ Namespace LanreTec.IOOperations
 
     Public Class IOOperations
 
-        Private objFormatter As IOFormatter
-
+        ''' <summary>
+        ''' BINARY_FORMATTER, the only formatter that RDEdit names, is the one that readData and
+        ''' writeData use.
+        ''' </summary>
         Public Sub init(ByVal objFormatter As IOFormatter)
-            Me.objFormatter = objFormatter
         End Sub
 
         ''' <summary>

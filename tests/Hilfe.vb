@@ -40,6 +40,13 @@ Friend Module Hilfe
         Return objProzess
     End Function
 
+    ' Wartet bis zu 30 Sekunden auf das Ende des Prozesses; läuft er dann noch, wird er beendet.
+    Friend Function beendet(ByVal objProzess As Process) As Boolean
+        Dim blnBeendet As Boolean = objProzess.WaitForExit(30000)
+        If blnBeendet Then objProzess.WaitForExit() Else objProzess.Kill()
+        Return blnBeendet
+    End Function
+
     Friend Function xdotool(ByVal strArgumente As String) As String
         Dim objInfo As New ProcessStartInfo("timeout", "20 xdotool " & strArgumente)
         objInfo.UseShellExecute = False

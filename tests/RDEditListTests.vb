@@ -32,13 +32,7 @@ Public Class RDEditListTests
     <Fact> Public Sub R3_StapelbetriebErstelltMitE2UndEndet_E1BleibtOffen_QZeigtKeineMeldung()
         Dim strListe As String = neueListe(eintrag(1, "eins"), eintrag(2, "zwö"))
         Dim strZiel As String = IO.Path.Combine(IO.Path.GetDirectoryName(strListe), "aus.rd")
-        Using objProzess As Process = starte(kopiereRDEdit(), "-i """ & strListe & """ -o """ & strZiel & """ -e2 -q", neuerOrdner(), New Text.StringBuilder)
-            Try
-                Assert.True(objProzess.WaitForExit(30000))
-            Finally
-                If Not objProzess.HasExited Then objProzess.Kill()
-            End Try
-        End Using
+        Assert.True(beendet(starte(kopiereRDEdit(), "-i """ & strListe & """ -o """ & strZiel & """ -e2 -q", neuerOrdner(), New Text.StringBuilder)))
         Assert.Equal("zwö", objRDDLL.RDString(strZiel, 2))
 
         IO.File.Delete(strZiel)

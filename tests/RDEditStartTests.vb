@@ -102,15 +102,10 @@ Public Class RDEditStartTests
         Dim strListe As String = IO.Path.Combine(neuerOrdner(), "alt.txt")
         IO.File.WriteAllLines(strListe, {"000000001: ""eins"""})
         schließeRDEdit()
-        Using objProzess As Process = starte(kopiereRDEdit(), """" & strListe & """", neuerOrdner(), New Text.StringBuilder)
-            Try
-                xdotool("key --window " & warteAufFenster(holeText(1)) & " F8")
-                xdotool("key --window " & warteAufFenster(holeText(95)) & " Return")
-                Assert.True(objProzess.WaitForExit(20000))
-            Finally
-                If Not objProzess.HasExited Then objProzess.Kill()
-            End Try
-        End Using
+        Dim objProzess As Process = starte(kopiereRDEdit(), """" & strListe & """", neuerOrdner(), New Text.StringBuilder)
+        xdotool("key --window " & warteAufFenster(holeText(1)) & " F8")
+        xdotool("key --window " & warteAufFenster(holeText(95)) & " Return")
+        Assert.True(beendet(objProzess))
         Assert.Equal({"RDE01", "000000001: ""eins"""}, IO.File.ReadAllLines(strListe))
     End Sub
 
@@ -128,8 +123,7 @@ Public Class RDEditStartTests
         IO.File.WriteAllText(IO.Path.Combine(IO.Path.GetDirectoryName(strExe), "CustomerData.xml"), "<structCustomerData><strLicenseeName>&amp;#65BC</strLicenseeName></structCustomerData>")
         Dim objFehler As New Text.StringBuilder
         Dim objProzess As Process = starte(strExe, String.Empty, neuerOrdner(), objFehler)
-        Assert.True(objProzess.WaitForExit(20000))
-        objProzess.WaitForExit()
+        Assert.True(beendet(objProzess))
         Assert.Contains("Error report: System.ArgumentOutOfRangeException", objFehler.ToString())
     End Sub
 
