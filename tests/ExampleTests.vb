@@ -6,7 +6,6 @@ Imports Xunit
 Public Class ExampleTests
     Implements IDisposable
 
-    Private ReadOnly objRDDLL As New RDDLL
     Private ReadOnly objProzess As Process
     Private ReadOnly strFenster As String
     Private ReadOnly objGröße As Size

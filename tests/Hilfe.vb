@@ -40,7 +40,9 @@ Friend Module Hilfe
         Return objProzess
     End Function
 
-    ' Wartet bis zu 30 Sekunden auf das Ende des Prozesses; läuft er dann noch, wird er beendet.
+    ''' <summary>
+    ''' Wartet bis zu 30 Sekunden auf das Ende des Prozesses; läuft er dann noch, wird er beendet.
+    ''' </summary>
     Friend Function beendet(ByVal objProzess As Process) As Boolean
         Dim blnBeendet As Boolean = objProzess.WaitForExit(30000)
         If blnBeendet Then objProzess.WaitForExit() Else objProzess.Kill()

@@ -5,7 +5,6 @@ Imports Xunit
 ''' </summary>
 Public Class RDDLLTests
 
-    Private ReadOnly objRDDLL As New RDDLL
     Private ReadOnly strExample As String = IO.Path.Combine(strBeispiel, "Example.rd")
 
     <Fact> Public Sub RDString_liefertTextInDerKodierungDerDatei_undLeerFürFehlendeID()
