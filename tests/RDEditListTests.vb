@@ -61,6 +61,19 @@ Public Class RDEditListTests
         Assert.Equal({"RDE01", eintrag(1), eintrag(2)}, IO.File.ReadAllLines(strListe))
         Assert.EndsWith(holeText(100) & "1.rd", frmHaupt().txtRDD.Text)
 
+        ' Die neue Liste liegt neben ihrer RD-Datei; das Erstellen überschreibt sie nicht.
+        Dim strNeu As String = IO.Path.ChangeExtension(frmHaupt().txtRDD.Text.Replace("\", "/"), ".rde")
+        Try
+            fügeStringHinzu("3")
+            frmHaupt().mnuSpeichern.PerformClick()
+            frmHaupt().cmdRDDateiErstellen.PerformClick()
+            Assert.Equal({"RDE01", eintrag(3, "neu")}, IO.File.ReadAllLines(strNeu))
+            Assert.Equal("neu", objRDDLL.RDString(IO.Path.ChangeExtension(strNeu, ".rd"), 3))
+        Finally
+            IO.File.Delete(strNeu)
+            IO.File.Delete(IO.Path.ChangeExtension(strNeu, ".rd"))
+        End Try
+
         starteRDEdit(Nothing, strListe)
         frmHaupt().lstRD.Items.RemoveAt(0)
         beantworteMeldung(DialogResult.No)
@@ -96,6 +109,13 @@ Public Class RDEditListTests
         frmHaupt().mnuSpeichernUnter.PerformClick()
         Assert.Equal({"RDE01", eintrag(1), eintrag(2)}, IO.File.ReadAllLines(strNeu))
         Assert.Equal(IO.Path.ChangeExtension(strNeu, ".rd"), frmHaupt().txtRDD.Text)
+
+        ' Scheitert das Speichern, sagt es das, und Ja vor Neu verwirft die Liste nicht.
+        IO.Directory.Delete(IO.Path.GetDirectoryName(strNeu), True)
+        Assert.Contains(holeText(92), ausgabe(Sub() frmHaupt().mnuSpeichern.PerformClick()))
+        beantworteMeldung(DialogResult.Yes)
+        frmHaupt().mnuNeu.PerformClick()
+        Assert.Equal({eintrag(1), eintrag(2)}, einträge())
     End Sub
 
     <Fact> Public Sub R7_HinzufügenVonStringUndDateiRelativZurListe()
@@ -145,6 +165,11 @@ Public Class RDEditListTests
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmHaupt().lstRD, {EventArgs.Empty})
         Assert.Equal("alt.bin", strGelesen)
         Assert.Equal({eintrag(1, "EINS"), "000000002: neu.bin"}, einträge())
+
+        ' Ein Doppelklick in eine leere Liste bearbeitet nichts.
+        starteRDEdit(Nothing, neueListe())
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmHaupt().lstRD, {EventArgs.Empty})
+        Assert.Empty(einträge())
     End Sub
 
     <Fact> Public Sub R9_LöschenEntferntDenGewähltenEintrag()
@@ -222,7 +247,7 @@ Public Class RDEditListTests
 
     <Fact> Public Sub Regel_UngültigeIDsWerdenAbgewiesen()
         starteRDEdit(Nothing, neueListe())
-        For Each strID As String In {"", "0", "1000000000"}
+        For Each strID As String In {"", "0", "1000000000", "12abc", "0000000001"}
             Assert.Contains(holeText(162), ausgabe(Sub() fügeStringHinzu(strID)))
         Next
         Assert.Empty(einträge())

@@ -16,6 +16,7 @@ Public Class frmHaupt
     Private blnFehlermeldungenUnterdrücken As Boolean
     Private blnOperationSofortStarten As Boolean
     Private blnNachOperationSchließen As Boolean
+    Private blnSpeichernFehlgeschlagen As Boolean
 #End Region
 
 #Region "Event-Handler Main-Formular"
@@ -264,7 +265,8 @@ Public Class frmHaupt
     End Sub
 
     Private Sub lstRD_DoubleClick(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles lstRD.DoubleClick
-        cmdRessourceBearbeiten_Click(New Object(), New EventArgs())
+        ' Like the edit button, a double-click edits only a selected entry.
+        If lstRD.SelectedIndex > -1 Then cmdRessourceBearbeiten_Click(New Object(), New EventArgs())
     End Sub
 
     Public Sub mnuEnde_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles mnuEnde.Click
@@ -298,7 +300,7 @@ Public Class frmHaupt
         ToolTip1.SetToolTip(lstRD, String.Empty)
 
         'Textfeld für Ausgabedatei setzen
-        txtRDD.Text = objCacheBDO.Dateiname
+        txtRDD.Text = System.IO.Path.ChangeExtension(objCacheBDO.Dateiname, objCacheBDO.DATEIERWEITERUNG_RESOURCEDATEI)
 
         ' Clears the default ID used by the add dialog.
         Tag = String.Empty
@@ -319,9 +321,9 @@ Public Class frmHaupt
         Dim i As Integer
         Do
             i = i + 1
-        Loop While IO.File.Exists(My.Application.Info.DirectoryPath & objCacheBDO.BACKSLASH & objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 100) & i & objCacheBDO.DATEIERWEITERUNG_RESOURCEDATEI)
+        Loop While IO.File.Exists(My.Application.Info.DirectoryPath & objCacheBDO.BACKSLASH & objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 100) & i & objCacheBDO.DATEIERWEITERUNG_RDEDIT_DATEI)
 
-        Return My.Application.Info.DirectoryPath & objCacheBDO.BACKSLASH & objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 100) & i & objCacheBDO.DATEIERWEITERUNG_RESOURCEDATEI
+        Return My.Application.Info.DirectoryPath & objCacheBDO.BACKSLASH & objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 100) & i & objCacheBDO.DATEIERWEITERUNG_RDEDIT_DATEI
     End Function
 
     Public Sub mnuÖffnen_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles mnuÖffnen.Click
@@ -410,8 +412,8 @@ Public Class frmHaupt
     End Sub
 
     ''' <summary>
-    ''' Returns False only on Cancel. Yes saves first, No discards, and an empty list is never asked
-    ''' about.
+    ''' Returns False on Cancel and when the save chosen with Yes fails. Yes saves first, No
+    ''' discards, and an empty list is never asked about.
     ''' </summary>
     Private Function frageObSpeichern() As Boolean
         Dim result As MsgBoxResult
@@ -423,6 +425,7 @@ Public Class frmHaupt
                 Case MsgBoxResult.Yes
                     'vorherige Datei speichern
                     Call mnuSpeichern_Click(mnuSpeichern, New System.EventArgs())
+                    If blnSpeichernFehlgeschlagen = True Then Return False
                 Case MsgBoxResult.Cancel
                     'Menüaufruf verlassen
                     Application.UseWaitCursor = False
@@ -437,6 +440,7 @@ Public Class frmHaupt
         Dim intZähler As Integer
 
         Application.UseWaitCursor = True
+        blnSpeichernFehlgeschlagen = False
 
         ' Without a file name, saving goes through Save As. That calls back here with a name set,
         ' or stops if cancelled.
@@ -447,16 +451,19 @@ Public Class frmHaupt
 
         Try
             ' CreateText overwrites the file. It writes "RDE01" and then one entry per line, the
-            ' format the open routine expects.
+            ' format the open routine expects. Using closes the file on a write error too.
             objRDDFile = System.IO.File.CreateText(objCacheBDO.Dateiname)
-            objRDDFile.WriteLine("RDE01")
+            Using objRDDFile
+                objRDDFile.WriteLine("RDE01")
 
-            For intZähler = 0 To lstRD.Items.Count - 1
-                objRDDFile.WriteLine(lstRD.Items(intZähler).ToString)
-            Next
-            objRDDFile.Close()
+                For intZähler = 0 To lstRD.Items.Count - 1
+                    objRDDFile.WriteLine(lstRD.Items(intZähler).ToString)
+                Next
+            End Using
         Catch
-            'Fehler ignorieren
+            'Fehlermeldung; die Liste gilt als nicht gespeichert
+            blnSpeichernFehlgeschlagen = True
+            objEinstellungFacade.öffneHilfe(objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 92))
         End Try
 
         Application.UseWaitCursor = False
@@ -744,7 +751,7 @@ Public Class frmHaupt
                 'Hinzufügen neuer Resource-Datei
                 objCacheBDO.Dateiname = holeNeuenRDDateiname()
 
-                txtRDD.Text = objCacheBDO.Dateiname
+                txtRDD.Text = System.IO.Path.ChangeExtension(objCacheBDO.Dateiname, objCacheBDO.DATEIERWEITERUNG_RESOURCEDATEI)
 
             End If
         End If

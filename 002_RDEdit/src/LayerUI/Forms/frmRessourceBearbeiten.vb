@@ -51,10 +51,11 @@ Namespace LayerUI.Forms
 
         Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
             ' Each early exit below must reset the wait cursor. The accepted range is 1 to
-            ' 999999999, so the ID fits the 9-digit padding.
+            ' 999999999, written with digits only and at most 9 of them, so the ID fits the 9-digit
+            ' padding.
             Application.UseWaitCursor = True
             'Test, ob Ressource-ID gültig
-            If Me.txtRessourceID.Text = String.Empty Or Val(Me.txtRessourceID.Text) < Byte.MinValue + 1 Or Val(Me.txtRessourceID.Text) > 999999999 Then
+            If Me.txtRessourceID.Text = String.Empty Or Val(Me.txtRessourceID.Text) < Byte.MinValue + 1 Or Val(Me.txtRessourceID.Text) > 999999999 Or Me.txtRessourceID.Text Like "*[!0-9]*" Or Len(Me.txtRessourceID.Text) > 9 Then
                 objEinstellungFacade.öffneHilfe(objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 162))
                 Application.UseWaitCursor = False
                 Exit Sub

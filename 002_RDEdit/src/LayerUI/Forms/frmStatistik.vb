@@ -73,6 +73,7 @@ Public Class frmStatistik
 					System.Windows.Forms.Application.UseWaitCursor = False
 
 					Me.Close()
+					Exit Sub
 				End Try
 			End If
 		Next
