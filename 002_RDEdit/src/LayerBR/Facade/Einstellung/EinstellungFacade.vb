@@ -45,8 +45,8 @@ Namespace LayerBR.Facade.Einstellung
         ''' </remarks>
         Public Function holeEinstellung() As Boolean
             Try
-                ' The deserialised object replaces the shared instance. On any exception the
-                ' previous instance stays in place.
+                ' The setter copies the deserialised values into the shared instance, so every
+                ' object that cached it sees them. On any exception the previous values stay.
                 EinstellungBDO.Instance = objEinstellungDAO.leseEinstellung()
             Catch ex As Exception
                 Return False
