@@ -177,7 +177,6 @@ Public Class frmHaupt
                 ' Str puts before positive numbers.
                 intPosition = intPosition + bytRES.Length
                 strRDT = strRDT & New String(CChar(objCacheBDO.NULL), 10 - Len(Trim(Str(intPosition)))) & intPosition
-                intPosition = intPosition
 
                 'Ressource in Datei schreiben.
                 Try
@@ -629,7 +628,7 @@ Public Class frmHaupt
             If blnEingestelltenLizenzschlüsselKopieren = False Then objEinstellungBDO.Lizenzschlüssel = objCacheBDO.LIZENZSCHLÜSSEL_TESTLIZENZ
 
             'Standardsprache auslesen
-            If CType(System.Globalization.CultureInfo.InstalledUICulture.TwoLetterISOLanguageName, String) = "en" Or CType(System.Globalization.CultureInfo.InstalledUICulture.TwoLetterISOLanguageName, String) = "de" Then
+            If System.Globalization.CultureInfo.InstalledUICulture.TwoLetterISOLanguageName = "en" Or System.Globalization.CultureInfo.InstalledUICulture.TwoLetterISOLanguageName = "de" Then
                 ' Only "en" and "de" have language files. Any other installed UI language falls
                 ' back to "en".
                 objEinstellungBDO.StandardSprache = System.Globalization.CultureInfo.InstalledUICulture.TwoLetterISOLanguageName
@@ -863,7 +862,7 @@ Public Class frmHaupt
     Private Sub mnuAutomatischesUpdate_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAutomatischesUpdate.CheckedChanged
         'Einstellung nur bei Änderung speichern
         If objEinstellungBDO.AutomatischesUpdate <> mnuAutomatischesUpdate.Checked Then
-            objEinstellungBDO.AutomatischesUpdate = CBool(mnuAutomatischesUpdate.Checked)
+            objEinstellungBDO.AutomatischesUpdate = mnuAutomatischesUpdate.Checked
             objEinstellungFacade.setzeEinstellung()
         End If
     End Sub

@@ -35,7 +35,7 @@ Public Class frmStatistik
 
 		Me.lblGrößeDerRessourcen.Text = "5" ' Wegen : "Datensatz" + VBLF
 
-		For lngCount = 0 To CInt(frmHaupt.lstRD.Items.Count - 1)
+		For lngCount = 0 To frmHaupt.lstRD.Items.Count - 1
 			' Text entries have a quote at column 12 and their text after it; any other entry
 			' holds a file path from column 12.
 			If Mid(GetItemString(frmHaupt.lstRD, lngCount), 12, 1) = """" Then
