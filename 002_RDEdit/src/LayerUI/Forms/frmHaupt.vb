@@ -905,7 +905,7 @@ Public Class frmHaupt
         frmRessourceBearbeiten.Text = objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 69)
         ' The ID is the text before the first DOPPELPUNKT with leading zeros removed, so
         ' "000000042" becomes "42" and an all-zero ID becomes empty.
-        frmRessourceBearbeiten.txtRessourceID.Text = Mid(VB6.GetItemString(lstRD, lstRD.SelectedIndex), 1, InStr(1, VB6.GetItemString(lstRD, lstRD.SelectedIndex), objCacheBDO.DOPPELPUNKT, CompareMethod.Binary) - 1).TrimStart(CChar("0"))
+        frmRessourceBearbeiten.txtRessourceID.Text = Mid(VB6.GetItemString(lstRD, lstRD.SelectedIndex), 1, InStr(1, VB6.GetItemString(lstRD, lstRD.SelectedIndex), objCacheBDO.DOPPELPUNKT, CompareMethod.Binary) - 1).TrimStart(CChar(objCacheBDO.NULL))
 
         ' The character two places after DOPPELPUNKT decides the type. A quote means a string
         ' resource whose text ends one character before the closing quote.

@@ -55,7 +55,7 @@ Namespace LayerUI.Forms
             ' padding.
             Application.UseWaitCursor = True
             'Test, ob Ressource-ID gültig
-            If Me.txtRessourceID.Text = String.Empty Or Val(Me.txtRessourceID.Text) < Byte.MinValue + 1 Or Val(Me.txtRessourceID.Text) > 999999999 Or Me.txtRessourceID.Text Like "*[!0-9]*" Or Len(Me.txtRessourceID.Text) > 9 Then
+            If Me.txtRessourceID.Text = String.Empty Or Val(Me.txtRessourceID.Text) < 1 Or Val(Me.txtRessourceID.Text) > 999999999 Or Me.txtRessourceID.Text Like "*[!0-9]*" Or Len(Me.txtRessourceID.Text) > 9 Then
                 objEinstellungFacade.öffneHilfe(objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 162))
                 Application.UseWaitCursor = False
                 Exit Sub
