@@ -24,7 +24,7 @@ Public Class frmStatistik
 	End Sub
 
 	Private Sub frmStatistik_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-		Dim lngCount As Integer
+		Dim intZähler As Integer
 		Dim Ressource As String
 
 		System.Windows.Forms.Application.UseWaitCursor = True
@@ -35,12 +35,12 @@ Public Class frmStatistik
 
 		Me.lblGrößeDerRessourcen.Text = "5" ' Wegen : "Datensatz" + VBLF
 
-		For lngCount = 0 To frmHaupt.lstRD.Items.Count - 1
+		For intZähler = 0 To frmHaupt.lstRD.Items.Count - 1
 			' Text entries have a quote at column 12 and their text after it; any other entry
 			' holds a file path from column 12.
-			If Mid(GetItemString(frmHaupt.lstRD, lngCount), 12, 1) = """" Then
+			If Mid(GetItemString(frmHaupt.lstRD, intZähler), 12, 1) = """" Then
 				' Als Text
-				Ressource = Mid(GetItemString(frmHaupt.lstRD, lngCount), 13)
+				Ressource = Mid(GetItemString(frmHaupt.lstRD, intZähler), 13)
 				Ressource = Mid(Ressource, 1, Len(Ressource) - 1)
 
 				' Escapes are turned back into control characters so each counts as the bytes it
@@ -61,11 +61,11 @@ Public Class frmStatistik
 				Try
 					' File entries count their current size on disk; if the file cannot be read, a
 					' warning is shown and the dialog closes.
-					Me.lblGrößeDerRessourcen.Text = CDbl(Me.lblGrößeDerRessourcen.Text) + FileLen(Mid(GetItemString(frmHaupt.lstRD, lngCount), 12))
+					Me.lblGrößeDerRessourcen.Text = CDbl(Me.lblGrößeDerRessourcen.Text) + FileLen(Mid(GetItemString(frmHaupt.lstRD, intZähler), 12))
 				Catch ex As Exception
                     MessageBox.Show(objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 93) & objCacheBDO.DOPPELPUNKT & vbCrLf & _
-                                       objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 98) & objCacheBDO.LEERZEICHEN & Mid(GetItemString(frmHaupt.lstRD, lngCount), 1, 9) & vbCrLf & _
-                                       objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 99) & objCacheBDO.LEERZEICHEN & Mid(GetItemString(frmHaupt.lstRD, lngCount), 12), _
+                                       objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 98) & objCacheBDO.LEERZEICHEN & Mid(GetItemString(frmHaupt.lstRD, intZähler), 1, 9) & vbCrLf & _
+                                       objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 99) & objCacheBDO.LEERZEICHEN & Mid(GetItemString(frmHaupt.lstRD, intZähler), 12), _
                                        objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 93), _
                                        MessageBoxButtons.OK, _
                                        MessageBoxIcon.Warning)
