@@ -127,6 +127,9 @@ Namespace LayerUI.Forms
                 Dim RessourceIDString As String = Nothing
                 Dim i As Integer
 
+                ' Under Mono a sorted list box sorts again as soon as an item is set, so the run is
+                ' raised unsorted, each entry once, and the list is sorted after it.
+                frmHaupt.lstRD.Sorted = False
                 For i = 0 To frmHaupt.lstRD.Items.Count - 1
                     ' On Yes, entries from the new ID upward are each raised by one only while
                     ' they are contiguous, and the run stops at the first gap. Example: new ID 2
@@ -148,6 +151,7 @@ Namespace LayerUI.Forms
                 Next i
 
 keine_neue_id_zuweisung:
+                frmHaupt.lstRD.Sorted = True
             End If
 
             If Me.optDateiRessource.Checked = True Then
