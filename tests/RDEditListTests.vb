@@ -226,23 +226,20 @@ Public Class RDEditListTests
         Dim strListe As String = neueListe(eintrag(1, "äb"), eintrag(2, "c\r\n"), "000000003: bild.png")
         Dim strOrdner As String = IO.Path.GetDirectoryName(strListe)
         IO.File.WriteAllBytes(IO.Path.Combine(strOrdner, "bild.png"), New Byte(99) {})
-        Dim strVorher As String = Environment.CurrentDirectory
-        Environment.CurrentDirectory = strOrdner
-        Try
-            starteRDEdit(Nothing, strListe)
-            erstelle(IO.Path.Combine(strOrdner, "aus.rd"))
-            Dim strWerte As String = Nothing
-            beimDialog(Function(objForm) TypeOf objForm Is frmStatistik,
-                       Sub(objForm)
-                           Dim objStatistik As frmStatistik = DirectCast(objForm, frmStatistik)
-                           strWerte = objStatistik.lblAnzahlDerRessourcen.Text & "|" & objStatistik.lblGrößeDerRessourcen.Text & "|" & objStatistik.lblGrößeDesDatenstrings.Text & "|" & objStatistik.lblGesamtgröße.Text
-                           objStatistik.cmdOK.PerformClick()
-                       End Sub)
-            frmHaupt().mnuStatistik.PerformClick()
-            Assert.Equal("3|" & (5 + 3 + 3 + 100) & "|100|" & FileLen(IO.Path.Combine(strOrdner, "aus.rd")), strWerte)
-        Finally
-            Environment.CurrentDirectory = strVorher
-        End Try
+        starteRDEdit(Nothing, strListe)
+        erstelle(IO.Path.Combine(strOrdner, "aus.rd"))
+        Dim strWerte As String = Nothing
+        beimDialog(Function(objForm) TypeOf objForm Is frmStatistik,
+                   Sub(objForm)
+                       Dim objStatistik As frmStatistik = DirectCast(objForm, frmStatistik)
+                       strWerte = objStatistik.lblAnzahlDerRessourcen.Text & "|" & objStatistik.lblGrößeDerRessourcen.Text & "|" & objStatistik.lblGrößeDesDatenstrings.Text & "|" & objStatistik.lblGesamtgröße.Text
+                       objStatistik.cmdOK.PerformClick()
+                   End Sub)
+        Dim objMeldung As Timer = beantworteMeldung(DialogResult.OK)
+        frmHaupt().mnuStatistik.PerformClick()
+        objMeldung.Stop()
+        Assert.NotEqual(strOrdner, Environment.CurrentDirectory)
+        Assert.Equal("3|" & (5 + 3 + 3 + 100) & "|100|" & FileLen(IO.Path.Combine(strOrdner, "aus.rd")), strWerte)
     End Sub
 
     <Fact> Public Sub Regel_UngültigeIDsWerdenAbgewiesen()
@@ -259,6 +256,10 @@ Public Class RDEditListTests
         starteRDEdit(Nothing, neueListe(eintrag(1), eintrag(2), eintrag(3), eintrag(5)))
         fügeStringHinzu("2", DialogResult.Yes)
         Assert.Equal({eintrag(1), eintrag(2, "neu"), eintrag(3, "2"), eintrag(4, "3"), eintrag(5)}, einträge())
+
+        starteRDEdit(Nothing, neueListe(eintrag(1, "b"), eintrag(2, "a")))
+        fügeStringHinzu("1", DialogResult.Yes)
+        Assert.Equal({eintrag(1, "neu"), eintrag(2, "b"), eintrag(3, "a")}, einträge())
 
         starteRDEdit(Nothing, neueListe(eintrag(1), eintrag(2), eintrag(3), eintrag(7)))
         fügeStringHinzu("2", DialogResult.No)

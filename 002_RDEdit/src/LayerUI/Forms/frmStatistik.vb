@@ -58,10 +58,15 @@ Public Class frmStatistik
 				End If
 			Else
 				' Als Datei
+				' A relative path is read from the list file's directory, as erstelleRD reads it.
+				Ressource = Mid(GetItemString(frmHaupt.lstRD, intZähler), 12)
+				If Ressource.IndexOf(objCacheBDO.DOPPELPUNKT) = -1 And Not IO.Path.IsPathRooted(Ressource) Then
+					Ressource = objCacheBDO.Dateiname.Substring(0, objCacheBDO.Dateiname.LastIndexOfAny((objCacheBDO.BACKSLASH & IO.Path.DirectorySeparatorChar).ToCharArray()) + 1) & Ressource
+				End If
 				Try
 					' File entries count their current size on disk; if the file cannot be read, a
 					' warning is shown and the dialog closes.
-					Me.lblGrößeDerRessourcen.Text = CDbl(Me.lblGrößeDerRessourcen.Text) + FileLen(Mid(GetItemString(frmHaupt.lstRD, intZähler), 12))
+					Me.lblGrößeDerRessourcen.Text = CDbl(Me.lblGrößeDerRessourcen.Text) + FileLen(Ressource)
 				Catch ex As Exception
                     MessageBox.Show(objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 93) & objCacheBDO.DOPPELPUNKT & vbCrLf & _
                                        objRDDLL.RDString(objCacheBDO.PfadRessourceDateiSprache, 98) & objCacheBDO.LEERZEICHEN & Mid(GetItemString(frmHaupt.lstRD, intZähler), 1, 9) & vbCrLf & _
